@@ -4,7 +4,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
-        Extract_7z(e.Data.GetData(DataFormats.FileDrop, False))
+        If e.Data.GetDataPresent(DataFormats.FileDrop, False) Then Extract_7z(e.Data.GetData(DataFormats.FileDrop, False))
     End Sub
 
     Private Sub MenuStrip1_ItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked
@@ -34,13 +34,13 @@ Public Class Form1
         Next
 
         If Mid(files, Len(files) - 3, 4) = ".001" Then
-            If Mid(files, Len(files) - 6, 3) = ".7z" Then
+            If LCase(Mid(files, Len(files) - 6, 3)) = ".7z" Then
                 ' For "D:\x\a.7z.001", cutting seven characters gives the output folder "D:\x\a".
                 Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 7) & """ """ & files & """", AppWinStyle.NormalFocus, True)
             Else
                 Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 4) & """ """ & files & """", AppWinStyle.NormalFocus, True)
             End If
-        ElseIf Mid(files, Len(files) - 2, 3) = ".7z" Then
+        ElseIf LCase(Mid(files, Len(files) - 2, 3)) = ".7z" Then
             Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 3) & """ """ & files & """", AppWinStyle.NormalFocus, True)
         Else
             Dim msgbox_return As MsgBoxResult = MessageBox.Show("*.001 파일 혹은 *.7z 파일을 드롭해주세요.", "7z Extractor") : Exit Sub

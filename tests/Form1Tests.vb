@@ -25,7 +25,11 @@ Public Class Form1Tests
 
     Private Sub Drop(ParamArray names As String())
         Dim files = names.Select(Function(name) Path.Combine(folder, name)).ToArray()
-        Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+        Drop(New DataObject(DataFormats.FileDrop, files))
+    End Sub
+
+    Private Sub Drop(data As IDataObject)
+        Dim e As New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
         GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {e})
     End Sub
 
@@ -96,6 +100,7 @@ Public Class Form1Tests
     Public Sub OtherKindOfFileIsRefused()
         File.WriteAllText(Path.Combine(folder, "notes.txt"), "notes")
         Assert.Equal("*.001 파일 혹은 *.7z 파일을 드롭해주세요.", MessageOf(Sub() Drop("notes.txt")))
+        Assert.Null(MessageOf(Sub() Drop(New DataObject(DataFormats.Text, "a.7z"))))
     End Sub
 
     <Fact>

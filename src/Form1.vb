@@ -8,7 +8,7 @@ Public Class Form1
     End Sub
 
     Private Sub MenuStrip1_ItemClicked(sender As Object, e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles MenuStrip1.ItemClicked
-        Dim msgbox_return As MsgBoxResult = MessageBox.Show("제작자: maker@contact.example" & vbCrLf & "홈페이지: http://homepage.example/", "7z Extractor")
+        MessageBox.Show("제작자: maker@contact.example" & vbCrLf & "홈페이지: http://homepage.example/", "7z Extractor")
     End Sub
 
     Private Sub Form1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
@@ -27,7 +27,7 @@ Public Class Form1
             ' A second counted file shows a warning and returns before any extraction. After the
             ' loop, files holds the last list entry.
             If count_x > 0 Then
-                Dim msgbox_return As MsgBoxResult = MessageBox.Show("한 개의 파일만 드롭해주세요.", "7z Extractor") : Exit Sub
+                MessageBox.Show("한 개의 파일만 드롭해주세요.", "7z Extractor") : Exit Sub
             ElseIf files <> Application.ExecutablePath Then
                 count_x += 1
             End If
@@ -43,7 +43,7 @@ Public Class Form1
         ElseIf LCase(Mid(files, Len(files) - 2, 3)) = ".7z" Then
             Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 3) & """ """ & files & """", AppWinStyle.NormalFocus, True)
         Else
-            Dim msgbox_return As MsgBoxResult = MessageBox.Show("*.001 파일 혹은 *.7z 파일을 드롭해주세요.", "7z Extractor") : Exit Sub
+            MessageBox.Show("*.001 파일 혹은 *.7z 파일을 드롭해주세요.", "7z Extractor") : Exit Sub
         End If
     End Sub
 End Class

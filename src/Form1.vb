@@ -21,27 +21,27 @@ Public Class Form1
 
     Private Sub Extract_7z(ByRef list As String())
         Dim count_x As Byte = 0
-        Dim files As String = ""
+        Dim file As String = ""
 
-        For Each files In list
+        For Each file In list
             ' A second counted file shows a warning and returns before any extraction. After the
-            ' loop, files holds the last list entry.
+            ' loop, file holds the last list entry.
             If count_x > 0 Then
                 MessageBox.Show("한 개의 파일만 드롭해주세요.", "7z Extractor") : Exit Sub
-            ElseIf files <> Application.ExecutablePath Then
+            ElseIf file <> Application.ExecutablePath Then
                 count_x += 1
             End If
         Next
 
-        If Mid(files, Len(files) - 3, 4) = ".001" Then
-            If LCase(Mid(files, Len(files) - 6, 3)) = ".7z" Then
+        If Mid(file, Len(file) - 3, 4) = ".001" Then
+            If LCase(Mid(file, Len(file) - 6, 3)) = ".7z" Then
                 ' For "D:\x\a.7z.001", cutting seven characters gives the output folder "D:\x\a".
-                Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 7) & """ """ & files & """", AppWinStyle.NormalFocus, True)
+                Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(file, 1, Len(file) - 7) & """ """ & file & """", AppWinStyle.NormalFocus, True)
             Else
-                Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 4) & """ """ & files & """", AppWinStyle.NormalFocus, True)
+                Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(file, 1, Len(file) - 4) & """ """ & file & """", AppWinStyle.NormalFocus, True)
             End If
-        ElseIf LCase(Mid(files, Len(files) - 2, 3)) = ".7z" Then
-            Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(files, 1, Len(files) - 3) & """ """ & files & """", AppWinStyle.NormalFocus, True)
+        ElseIf LCase(Mid(file, Len(file) - 2, 3)) = ".7z" Then
+            Shell(Application.StartupPath & "\7z.ex_ x -o""" & Mid(file, 1, Len(file) - 3) & """ """ & file & """", AppWinStyle.NormalFocus, True)
         Else
             MessageBox.Show("*.001 파일 혹은 *.7z 파일을 드롭해주세요.", "7z Extractor") : Exit Sub
         End If
